@@ -1,0 +1,222 @@
+Imports System.Drawing.Color
+Imports System.Data.OleDb
+Imports Microsoft.Win32
+
+Public Class frmExporter
+    Inherits System.Windows.Forms.Form
+
+    Private objSource As OleDbConnection
+    Private objDest As OleDbConnection
+    ''' <summary>
+    ''' Column 2 of an OleDb Tables schema row is TABLE_NAME.
+    ''' </summary>
+    Private Const TABLE_NAME_COL As Integer = 2
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+#Region "Form Events"
+
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        FormManagement.LoadFormSettings(Me)
+    End Sub
+
+    Private Sub frmMain_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        FormManagement.SaveFormSettings(Me)
+        If objSource IsNot Nothing Then objSource.Close()
+        If objDest IsNot Nothing Then objDest.Close()
+    End Sub
+
+#End Region
+
+    Private Sub lblTables_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTables.Click
+
+    End Sub
+
+    Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
+        If objSource Is Nothing Then
+            objSource = New OleDbConnection(SourceConnectionString.Text)
+            objSource.Open()
+        Else
+            ' The connection string is only changed while the connection is closed, so close
+            ' before reassigning and reopening.
+            objSource.Close()
+            objSource.ConnectionString = SourceConnectionString.Text
+            objSource.Open()
+        End If
+
+        Dim i As Integer = 0
+        ' The restriction array is catalog, schema, name, type. Only rows of type "TABLE" are
+        ' returned, so views and system tables are left out.
+        Dim objDataTable As DataTable = objSource.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
+
+        For i = 0 To objDataTable.Rows.Count - 1
+            lstTables.Items.Add(objDataTable.Rows(i).Item(TABLE_NAME_COL))
+        Next
+
+    End Sub
+
+    Private Sub btnAddTable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddTable.Click
+        Dim x As String
+        For Each x In lstTables.CheckedItems
+            lstDestinations.Items.Add(x)
+        Next
+    End Sub
+
+    Private Sub btnRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemove.Click
+        Dim remove As New Collection
+        ' Checked items are copied out first, because removing items while enumerating
+        ' CheckedItems would change the collection being walked.
+        Dim x As String
+        For Each x In lstDestinations.CheckedItems
+            remove.Add(x)
+        Next
+        For Each x In remove
+            lstDestinations.Items.Remove(x)
+        Next
+    End Sub
+
+    Private Sub btnSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAll.Click
+        Dim i As Integer
+        For i = 0 To lstTables.Items.Count - 1
+            lstTables.SetItemChecked(i, True)
+        Next
+    End Sub
+
+    Private Sub btnAddSQL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If lstTables.CheckedItems.Count = 0 Then Exit Sub
+
+        Dim s As String = InputBox("Please enter an SQL Statement: ", "SQL Statement", "Select * From " + lstTables.CheckedItems.Item(0))
+        If s = "" Then Exit Sub
+
+        lstDestinations.Items.Add(s, False)
+    End Sub
+
+    Public Sub ColorizeRichText(ByVal colorCodes As Array, ByVal rtf As RichTextBox)
+        Dim aNum As Integer
+        Dim b As Array
+        Dim i As Integer = 0
+        Dim x As Integer
+
+        For Each b In colorCodes
+            ' Element 0 of each entry in colorCodes is an HTML color string; elements 1 onward are
+            ' the terms painted in that color, matched case-insensitively.
+            For aNum = 1 To b.Length - 1 Step 1
+                x = InStr(rtf.Text, b(aNum), vbTextCompare)
+
+                While x > 0
+                    rtf.Select(x - 1, Len(b(aNum)))
+                    rtf.SelectionColor = System.Drawing.ColorTranslator.FromHtml(b(0))
+                    ' InStr is 1-based and Select is 0-based, hence x - 1 above. A match at x = 5
+                    ' of length 3 selects from index 4, and the next search starts at 8.
+                    x = InStr(x + Len(b(aNum)), rtf.Text, b(aNum), vbTextCompare)
+                    ' i is never reset, so it counts matches across every term and color. Once it
+                    ' passes 10000, each later term gets at most one highlight.
+                    i = i + 1
+                    If i > 10000 Then Exit While ' If for some strange reason we get into an infinite loop.
+                End While
+
+            Next
+        Next
+    End Sub
+
+    Private Sub btnRails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerate.Click
+        Dim ds As New DataSet
+        Dim i As Integer = 0
+        lstErrors.Items.Clear()
+
+        For Each x As String In lstDestinations.Items
+            Dim dt As DataTable = exportData(x, txtContent, InStr(x, "select", vbTextCompare) > 0)
+            dt.TableName = x
+            ds.Tables.Add(dt)
+        Next
+        dgMain.DataSource = ds
+    End Sub
+
+    Function exportData(tblName As String, t As TextBox, isSQL As Boolean) As DataTable
+        If objSource Is Nothing Then Return Nothing
+        If objSource.State <> ConnectionState.Open Then Return Nothing
+
+        Dim odbCmd As OleDbCommand
+        Dim oaDA As OleDbDataAdapter
+        Dim sql As String
+
+        If isSQL Then
+            sql = tblName
+        Else
+            sql = "select * from " & tblName
+        End If
+
+        odbCmd = New OleDbCommand(sql, objSource)
+
+        oaDA = New OleDbDataAdapter(odbCmd)
+
+        Dim dtbl As New Data.DataTable
+
+        Try
+            oaDA.Fill(dtbl) 'populates dataset
+        Catch ex As Exception
+            ' A failed Fill is listed here, and the empty table is still written and returned.
+            lstErrors.Items.Add("Error: Table=" & tblName & ";" & ex.Message)
+        End Try
+
+        Dim bAddedTimeStamp As Boolean = False
+
+
+        ' This edits the control's text, so the trailing backslash stays for later tables and
+        ' later runs.
+        If Not destDir.Text.EndsWith("\") Then
+            destDir.Text &= "\"
+        End If
+
+
+        t.Text &= "'----filename: " & destDir.Text & tblName & ".csv" & AppExt.GetNewLines(1)
+
+        Dim dRow As DataRow
+        Dim i As Integer
+        For Each dRow In dtbl.Rows
+            For i = 0 To dRow.ItemArray.Length - 1 Step 1
+                ' Numbers are written bare and other values quoted, with a delimiter after every
+                ' field. A row (1, abc) with "," gives 1,"abc",
+                If IsNumeric(dRow(i)) Then
+                    t.Text += dRow(i) & txtDelimiter.Text
+                Else
+                    t.Text += """" & dRow(i) & """" & txtDelimiter.Text
+                End If
+            Next
+            t.Text &= AppExt.GetNewLines(1)
+        Next
+
+        t.Text &= AppExt.GetNewLines(3)
+
+        oaDA.Dispose()
+        Return dtbl
+    End Function
+
+    Private Sub lblOption3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblOption3.Click
+
+    End Sub
+
+    Private Sub tpOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tpOptions.Click
+
+    End Sub
+
+    Function isNewProject()
+        Return (action.Text = "new_project")
+    End Function
+
+    Function isExistingProject()
+        Return (action.Text = "existing_project")
+    End Function
+
+    Private Sub rubyDir_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles destDir.SelectedIndexChanged
+
+    End Sub
+End Class
