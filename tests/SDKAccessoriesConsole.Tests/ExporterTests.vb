@@ -1,0 +1,37 @@
+Public Class ExporterTests
+
+    <Fact>
+    Public Sub LoadListsTheTablesAndTheButtonsMoveThem()
+        Using main As New frmMain
+            Dim f = OpenTool(Of frmExporter)(main, main.mnuDataExporter)
+            LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
+            Assert.Equal({"Customers", "Orders"}, Items(f.lstTables.Items))
+            Assert.Equal({"Customers", "Orders"}, Items(f.lstDestinations.Items))
+
+            f.lstDestinations.SetItemChecked(0, True)
+            f.lstDestinations.SetItemChecked(1, True)
+            f.btnRemove.PerformClick()
+            Assert.Empty(f.lstDestinations.Items)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesEachRowAndListsTheTablesThatFail()
+        Using main As New frmMain
+            Dim f = OpenTool(Of frmExporter)(main, main.mnuDataExporter)
+            LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
+            f.lstDestinations.Items.Add("Missing")
+            f.destDir.Text = "/tmp/out"
+            f.txtDelimiter.Text = ";"
+            f.btnGenerate.PerformClick()
+
+            Dim content As String = f.txtContent.Text
+            Assert.Contains("'----filename: /tmp/out\Customers.csv" & vbCrLf & "1;""Ann"";", content)
+            Assert.Contains("'----filename: /tmp/out\Orders.csv" & vbCrLf & "10;1;12.5;2.25;" & vbCrLf, content)
+            Assert.Contains("'----filename: /tmp/out\Missing.csv" & vbCrLf, content)
+            Assert.StartsWith("Error: Table=Missing;", Assert.Single(Items(f.lstErrors.Items)))
+            Assert.Equal("Ann", DirectCast(f.dgMain.DataSource, DataSet).Tables("Customers").Rows(0)("Name"))
+        End Using
+    End Sub
+
+End Class

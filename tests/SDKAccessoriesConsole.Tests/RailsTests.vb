@@ -1,0 +1,38 @@
+Public Class RailsTests
+
+    <Fact>
+    Public Sub LoadListsTheTablesAndTheButtonsMoveThem()
+        Using main As New frmMain
+            Dim f = OpenTool(Of frmRails)(main, main.MenuItem1)
+            LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
+            Assert.Equal({"Customers", "Orders"}, Items(f.lstTables.Items))
+            Assert.Equal({"Customers", "Orders"}, Items(f.lstDestinations.Items))
+
+            f.lstDestinations.SetItemChecked(1, True)
+            f.btnRemove.PerformClick()
+            Assert.Equal({"Customers"}, Items(f.lstDestinations.Items))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BatchFileHasTheFolderLinesAndOneScaffoldPerTable()
+        Using main As New frmMain
+            Dim f = OpenTool(Of frmRails)(main, main.MenuItem1)
+            LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
+            f.lstDestinations.Items.Add("Missing")
+            f.lstDestinations.Items.Add("select Name from Customers")
+            f.btnRails.PerformClick()
+
+            Dim batch As String = f.txtRails.Text
+            Assert.Contains(vbCrLf & "E:" & vbCrLf & "cd\" & vbCrLf & "cd Ruby193" & vbCrLf, batch)
+            Assert.Contains(vbCrLf & "cd myapp" & vbCrLf, batch)
+            Assert.Contains("rails generate scaffold Customers  id:primary_key  name:string  born:datetime  active:boolean " & vbCrLf, batch)
+            Assert.Contains("rails generate scaffold Orders  id:primary_key  customer_id:integer  total:decimal  weight:string " & vbCrLf, batch)
+            Assert.Contains(vbCrLf & "rake db:migrate" & vbCrLf, batch)
+            Assert.Equal({"fieldnotfound-type=System.Double", "Error loading: select * from [Missing]", "Error - Cannot insert SQL Statement here."},
+                         Items(f.lstErrors.Items))
+            Assert.Equal(3, DirectCast(f.dgMain.DataSource, DataSet).Tables.Count)
+        End Using
+    End Sub
+
+End Class
