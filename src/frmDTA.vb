@@ -57,6 +57,7 @@ Public Class frmDTA
         Dim tblUserTables As DataTable = objSource.GetOleDbSchemaTable _
             (OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
 
+        lstTables.Items.Clear()
         For i = 0 To tblUserTables.Rows.Count - 1
             lstTables.Items.Add(tblUserTables.Rows(i).Item(2))
         Next

@@ -57,6 +57,7 @@ Public Class frmExporter
         ' returned, so views and system tables are left out.
         Dim objDataTable As DataTable = objSource.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
 
+        lstTables.Items.Clear()
         For i = 0 To objDataTable.Rows.Count - 1
             lstTables.Items.Add(objDataTable.Rows(i).Item(TABLE_NAME_COL))
         Next

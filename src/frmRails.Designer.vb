@@ -215,7 +215,7 @@ Partial Class frmRails
         Me.action.Name = "action"
         Me.action.Size = New System.Drawing.Size(232, 21)
         Me.action.TabIndex = 5
-        Me.action.Text = "newproject"
+        Me.action.Text = "new_project"
         '
         'lblOption3
         '

@@ -58,8 +58,8 @@ Public Class frmRails
 
         Dim i As Integer = 0
 
+        lstTables.Items.Clear()
         For i = 0 To dt.Rows.Count - 1
-            ' The list is never cleared, so loading again appends the same names a second time.
             lstTables.Items.Add(dt.Rows.Item(i).Item(TABLE_NAME_COL))
         Next
 
@@ -283,8 +283,8 @@ Public Class frmRails
     End Sub
 
     ''' <summary>
-    ''' Only the exact text "new_project" counts, so anything else, including the initial
-    ''' "newproject", takes the existing-project path.
+    ''' Only the exact text "new_project", the combo's first item and initial text, counts; anything
+    ''' else takes the existing-project path.
     ''' </summary>
     Function isNewProject()
         Return (action.Text = "new_project")

@@ -5,9 +5,10 @@ Public Class DTATests
         Using main As New frmMain
             Dim f = OpenTool(Of frmDTA)(main, main.mnuDTA)
             LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
-
-            Assert.Equal({"Customers", "Orders"}, Items(f.lstTables.Items))
             Assert.Equal(2, f.lstTables.CheckedItems.Count)
+
+            f.btnLoad.PerformClick()
+            Assert.Equal({"Customers", "Orders"}, Items(f.lstTables.Items))
             Assert.Equal({"Customers", "Orders"}, Items(f.lstDestinations.Items))
 
             f.lstDestinations.SetItemChecked(0, True)

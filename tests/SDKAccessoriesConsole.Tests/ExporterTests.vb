@@ -5,6 +5,7 @@ Public Class ExporterTests
         Using main As New frmMain
             Dim f = OpenTool(Of frmExporter)(main, main.mnuDataExporter)
             LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
+            f.btnLoad.PerformClick()
             Assert.Equal({"Customers", "Orders"}, Items(f.lstTables.Items))
             Assert.Equal({"Customers", "Orders"}, Items(f.lstDestinations.Items))
 

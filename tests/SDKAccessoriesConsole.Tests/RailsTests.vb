@@ -5,6 +5,7 @@ Public Class RailsTests
         Using main As New frmMain
             Dim f = OpenTool(Of frmRails)(main, main.MenuItem1)
             LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
+            f.btnLoad.PerformClick()
             Assert.Equal({"Customers", "Orders"}, Items(f.lstTables.Items))
             Assert.Equal({"Customers", "Orders"}, Items(f.lstDestinations.Items))
 
@@ -25,13 +26,20 @@ Public Class RailsTests
 
             Dim batch As String = f.txtRails.Text
             Assert.Contains(vbCrLf & "E:" & vbCrLf & "cd\" & vbCrLf & "cd Ruby193" & vbCrLf, batch)
-            Assert.Contains(vbCrLf & "cd myapp" & vbCrLf, batch)
+            Assert.Contains(vbCrLf & "rails new myapp" & vbCrLf & "cd myapp" & vbCrLf, batch)
+            Assert.Contains(vbCrLf & "rails generate controller home index" & vbCrLf, batch)
             Assert.Contains("rails generate scaffold Customers  id:primary_key  name:string  born:datetime  active:boolean " & vbCrLf, batch)
             Assert.Contains("rails generate scaffold Orders  id:primary_key  customer_id:integer  total:decimal  weight:string " & vbCrLf, batch)
-            Assert.Contains(vbCrLf & "rake db:migrate" & vbCrLf, batch)
+            Assert.Contains(vbCrLf & "rake db:migrate" & vbCrLf & "Echo--- Manually Edit config/route.rb", batch)
             Assert.Equal({"fieldnotfound-type=System.Double", "Error loading: select * from [Missing]", "Error - Cannot insert SQL Statement here."},
                          Items(f.lstErrors.Items))
             Assert.Equal(3, DirectCast(f.dgMain.DataSource, DataSet).Tables.Count)
+
+            f.action.SelectedItem = "exisiting_project"
+            f.lstDestinations.Items.Clear()
+            f.btnRails.PerformClick()
+            Assert.DoesNotContain("rails new myapp", f.txtRails.Text)
+            Assert.Contains(vbCrLf & "cd myapp" & vbCrLf, f.txtRails.Text)
         End Using
     End Sub
 
