@@ -39,7 +39,7 @@ Module FormManagement
 
                 Else
                     ' Each field appends text such as ' city="Oslo"', with a leading space.
-                    result = result & " " & c.Name & "=""" & c.Text & """"
+                    result = result & " " & c.Name & "=""" & Security.SecurityElement.Escape(c.Text) & """"
                 End If
             End If
         End If

@@ -113,8 +113,8 @@ Public Class frmDTA
             Else
                 sqlAction = "select * from " & item
             End If
-            txtScript.Text = txtScript.Text + vbCrLf & "<action tableName=""" & item & """>" _
-                & sqlAction & "</action>" & vbCrLf
+            txtScript.Text = txtScript.Text + vbCrLf & "<action tableName=""" & Security.SecurityElement.Escape(item) & """>" _
+                & Security.SecurityElement.Escape(sqlAction) & "</action>" & vbCrLf
         Next
         txtScript.Text = txtScript.Text & "</datatransferscript>"
 

@@ -51,6 +51,8 @@ Public Class DTATests
             Dim f = OpenTool(Of frmDTA)(main, main.mnuDTA)
             LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
             f.lstDestinations.Items.Add("select Name from Customers")
+            Dim sql As String = "select Name from Customers where Name <> 'B&o'"
+            f.lstDestinations.Items.Add(sql)
             f.btnRegenXML.PerformClick()
 
             Dim script As String = f.txtScript.Text
@@ -63,6 +65,8 @@ Public Class DTATests
             Assert.Contains("<action tableName=""Orders"">select * from Orders</action>", script)
             Assert.Contains("<action tableName=""select Name from Customers"">select Name from Customers</action>", script)
             Assert.EndsWith("</datatransferscript>", script)
+            Dim action = Xml.Linq.XElement.Parse(script).Elements("action").Last()
+            Assert.Equal({sql, sql}, {action.Attribute("tableName").Value, action.Value})
 
             f.txtScript.Select(1, "datatransferscript".Length)
             Assert.Equal(Color.Navy.ToArgb(), f.txtScript.SelectionColor.ToArgb())
