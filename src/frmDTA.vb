@@ -211,8 +211,10 @@ Public Class frmDTA
             txtRails.Text += (AppExt.GetTabs(2) & "create_table :" & item & " do |t|") & GetNewLines(1)
 
             dt = addRailsTable(item, txtRails)
-            dt.TableName = item
-            ds.Tables.Add(dt)
+            If dt IsNot Nothing AndAlso Not ds.Tables.Contains(item) Then
+                dt.TableName = item
+                ds.Tables.Add(dt)
+            End If
 
             txtRails.Text += (AppExt.GetTabs(2) & "end") & GetNewLines(1)
             txtRails.Text += (AppExt.GetTabs(1) & "end") & GetNewLines(1)

@@ -135,8 +135,10 @@ Public Class frmExporter
 
         For Each x As String In lstDestinations.Items
             Dim dt As DataTable = exportData(x, txtContent, InStr(x, "select", vbTextCompare) > 0)
-            dt.TableName = x
-            ds.Tables.Add(dt)
+            If dt IsNot Nothing AndAlso Not ds.Tables.Contains(x) Then
+                dt.TableName = x
+                ds.Tables.Add(dt)
+            End If
         Next
         dgMain.DataSource = ds
     End Sub

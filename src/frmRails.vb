@@ -190,10 +190,11 @@ Public Class frmRails
 
             Else
                 tbl = addRailsTable(s, txtRails)
-                tbl.TableName = s
-                ' DataSet.Tables.Add throws on a duplicate name, so listing the same table twice
-                ' stops generation here.
-                ds.Tables.Add(tbl)
+                ' A table listed twice gets one grid table, and none comes without a connection.
+                If tbl IsNot Nothing AndAlso Not ds.Tables.Contains(s) Then
+                    tbl.TableName = s
+                    ds.Tables.Add(tbl)
+                End If
                 txtRails.Text += AppExt.GetNewLines(3)
                 txtRails.Text += ":------------------------------>" + AppExt.GetNewLines(2)
 

@@ -102,6 +102,15 @@ Public Class DTATests
             Dim grid = DirectCast(f.dgMain.DataSource, DataSet)
             Assert.Equal({"CustomerID", "Name", "Born", "Active"},
                          grid.Tables("Customers").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("ColumnName"))).ToArray())
+
+            ' the same tables added twice, then a reload that fails with them still listed
+            f.btnAddTable.PerformClick()
+            f.btnRails.PerformClick()
+            Assert.Equal(3, DirectCast(f.dgMain.DataSource, DataSet).Tables.Count)
+            f.SourceConnectionString.Text = "Data Source=/nonexistent/shop.db"
+            Assert.ThrowsAny(Of Exception)(Sub() f.btnLoad.PerformClick())
+            f.btnRails.PerformClick()
+            Assert.Contains("class CreateOrders", f.txtRails.Text)
         End Using
     End Sub
 

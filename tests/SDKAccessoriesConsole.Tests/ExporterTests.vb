@@ -21,6 +21,7 @@ Public Class ExporterTests
         Using main As New frmMain
             Dim f = OpenTool(Of frmExporter)(main, main.mnuDataExporter)
             LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
+            f.btnAddTable.PerformClick()
             f.lstDestinations.Items.Add("Missing")
             f.destDir.Text = "/tmp/out"
             f.txtDelimiter.Text = ";"

@@ -35,6 +35,15 @@ Public Class RailsTests
                          Items(f.lstErrors.Items))
             Assert.Equal(3, DirectCast(f.dgMain.DataSource, DataSet).Tables.Count)
 
+            ' the same tables added twice, then a reload that fails with them still listed
+            f.btnAddTable.PerformClick()
+            f.btnRails.PerformClick()
+            Assert.Equal(3, DirectCast(f.dgMain.DataSource, DataSet).Tables.Count)
+            f.SourceConnectionString.Text = "Data Source=/nonexistent/shop.db"
+            Assert.ThrowsAny(Of Exception)(Sub() f.btnLoad.PerformClick())
+            f.btnRails.PerformClick()
+            Assert.Contains("rake db:migrate", f.txtRails.Text)
+
             f.action.SelectedItem = "exisiting_project"
             f.lstDestinations.Items.Clear()
             f.btnRails.PerformClick()
