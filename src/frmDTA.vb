@@ -252,7 +252,7 @@ Public Class frmDTA
             End If
         End If
 
-        sqlStr = "select * from " & tblName
+        sqlStr = "select * from " & New OleDbCommandBuilder().QuoteIdentifier(tblName, objSource)
         cmd = New OleDbCommand(sqlStr, objSource)
         Try
             rdr = cmd.ExecuteReader()

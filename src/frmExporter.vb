@@ -154,7 +154,7 @@ Public Class frmExporter
         If isSQL Then
             sql = tblName
         Else
-            sql = "select * from " & tblName
+            sql = "select * from " & New OleDbCommandBuilder().QuoteIdentifier(tblName, objSource)
         End If
 
         odbCmd = New OleDbCommand(sql, objSource)

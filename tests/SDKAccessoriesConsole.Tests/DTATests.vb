@@ -96,7 +96,7 @@ Public Class DTATests
             Assert.Contains("t.decimal" & tab & ":total" & vbCrLf, script)
             Assert.Contains("t.string" & tab & ":weight" & vbCrLf, script)
             Assert.Contains("t.timestamps", script)
-            Assert.Equal({"fieldnotfound-type=System.Double", "Error loading: select * from Missing", "Error - Cannot insert SQL Statement here."},
+            Assert.Equal({"fieldnotfound-type=System.Double", "Error loading: select * from [Missing]", "Error - Cannot insert SQL Statement here."},
                          Items(f.lstErrors.Items))
 
             Dim grid = DirectCast(f.dgMain.DataSource, DataSet)

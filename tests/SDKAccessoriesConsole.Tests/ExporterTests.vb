@@ -23,6 +23,7 @@ Public Class ExporterTests
             LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
             f.btnAddTable.PerformClick()
             f.lstDestinations.Items.Add("Missing")
+            f.lstDestinations.Items.Add("Customer Names")
             f.destDir.Text = "/tmp/out"
             f.txtDelimiter.Text = ";"
             f.btnGenerate.PerformClick()
@@ -31,6 +32,7 @@ Public Class ExporterTests
             Assert.Contains("'----filename: /tmp/out\Customers.csv" & vbCrLf & "1;""Ann"";", content)
             Assert.Contains("'----filename: /tmp/out\Orders.csv" & vbCrLf & "10;1;12.5;2.25;" & vbCrLf, content)
             Assert.Contains("'----filename: /tmp/out\Missing.csv" & vbCrLf, content)
+            Assert.Contains("'----filename: /tmp/out\Customer Names.csv" & vbCrLf & """Ann"";" & vbCrLf, content)
             Assert.StartsWith("Error: Table=Missing;", Assert.Single(Items(f.lstErrors.Items)))
             Assert.Equal("Ann", DirectCast(f.dgMain.DataSource, DataSet).Tables("Customers").Rows(0)("Name"))
         End Using

@@ -13,7 +13,7 @@ Friend Module Shop
             Using cmd As New SqliteCommand(
                 "create table Customers (CustomerID integer primary key, Name text, Born datetime, Active boolean);" &
                 "create table Orders (OrderID integer primary key, CustomerID integer, Total decimal, Weight double);" &
-                "create view CustomerNames as select Name from Customers;" &
+                "create view [Customer Names] as select Name from Customers;" &
                 "insert into Customers values (1, 'Ann', '2020-01-02', 1);" &
                 "insert into Orders values (10, 1, 12.5, 2.25);", db)
                 cmd.ExecuteNonQuery()
