@@ -187,11 +187,11 @@ Public Class frmExporter
         For Each dRow In dtbl.Rows
             For i = 0 To dRow.ItemArray.Length - 1 Step 1
                 ' Numbers are written bare and other values quoted, with a delimiter after every
-                ' field. A row (1, abc) with "," gives 1,"abc",
+                ' field, and quotes inside a value doubled. A row (1, a"bc) with "," gives 1,"a""bc",
                 If IsNumeric(dRow(i)) Then
                     t.Text += dRow(i) & txtDelimiter.Text
                 Else
-                    t.Text += """" & dRow(i) & """" & txtDelimiter.Text
+                    t.Text += """" & Replace(dRow(i) & "", """", """""") & """" & txtDelimiter.Text
                 End If
             Next
             t.Text &= AppExt.GetNewLines(1)

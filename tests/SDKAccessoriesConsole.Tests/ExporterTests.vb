@@ -32,6 +32,7 @@ Public Class ExporterTests
             Assert.Contains("'----filename: /tmp/out\Customers.csv" & vbCrLf & "1;""Ann"";", content)
             Assert.Contains("'----filename: /tmp/out\Orders.csv" & vbCrLf & "10;1;12.5;2.25;" & vbCrLf, content)
             Assert.Contains("'----filename: /tmp/out\Missing.csv" & vbCrLf, content)
+            Assert.Contains(vbCrLf & "2;""Bo """"B"""""";"""";", content)
             Assert.Contains("'----filename: /tmp/out\Customer Names.csv" & vbCrLf & """Ann"";" & vbCrLf, content)
             Assert.StartsWith("Error: Table=Missing;", Assert.Single(Items(f.lstErrors.Items)))
             Assert.Equal("Ann", DirectCast(f.dgMain.DataSource, DataSet).Tables("Customers").Rows(0)("Name"))

@@ -15,6 +15,7 @@ Friend Module Shop
                 "create table Orders (OrderID integer primary key, CustomerID integer, Total decimal, Weight double);" &
                 "create view [Customer Names] as select Name from Customers;" &
                 "insert into Customers values (1, 'Ann', '2020-01-02', 1);" &
+                "insert into Customers values (2, 'Bo ""B""', null, 0);" &
                 "insert into Orders values (10, 1, 12.5, 2.25);", db)
                 cmd.ExecuteNonQuery()
             End Using
