@@ -271,12 +271,10 @@ Public Class frmDTA
         For Each dr In tblSchema.Rows
             'remove id from columnname
             columnName = LCase(dr("ColumnName"))
-            If columnName.Length >= 2 Then
-                ' A column whose lowercased name ends in "id" sets tableHasID. At ordinal 0 it
-                ' becomes the primary key; later it becomes "<prefix>_id", so "CustomerID" gives
-                ' ":customer_id".
-                tableHasID = (columnName.Substring(columnName.Length - 2, 2) = "id")
-            End If
+            ' A column whose lowercased name ends in "id" sets tableHasID. At ordinal 0 it
+            ' becomes the primary key; later it becomes "<prefix>_id", so "CustomerID" gives
+            ' ":customer_id".
+            tableHasID = columnName.Length >= 2 AndAlso (columnName.Substring(columnName.Length - 2, 2) = "id")
             If tableHasID And (dr("ColumnOrdinal") = 0) Then
                 t.Text += AppExt.GetTabs(3) & "t.primary_key :id"
             ElseIf tableHasID And (dr("ColumnOrdinal") > 0) Then

@@ -250,9 +250,7 @@ Public Class frmRails
         For Each dr In dt.Rows
             s = LCase$(dr("ColumnName"))
 
-            If s.Length >= 2 Then
-                isID = s.Substring(s.Length - 2, 2) = "id"
-            End If
+            isID = s.Length >= 2 AndAlso s.Substring(s.Length - 2, 2) = "id"
             ' A first column whose lower-cased name ends in "id" becomes the primary key.
             If isID And dr("ColumnOrdinal") = 0 Then
                 t.Text += " id:primary_key "
