@@ -132,6 +132,7 @@ Public Class frmExporter
         Dim ds As New DataSet
         Dim i As Integer = 0
         lstErrors.Items.Clear()
+        txtContent.Text = ""
 
         For Each x As String In lstDestinations.Items
             Dim dt As DataTable = exportData(x, txtContent, InStr(x, "select", vbTextCompare) > 0)
@@ -188,13 +189,15 @@ Public Class frmExporter
             For i = 0 To dRow.ItemArray.Length - 1 Step 1
                 ' Numbers are written bare and other values quoted, with a delimiter after every
                 ' field, and quotes inside a value doubled. A row (1, a"bc) with "," gives 1,"a""bc",
+                ' AppendText adds at the end; setting the whole Text for each field takes time that
+                ' grows with the square of the rows.
                 If IsNumeric(dRow(i)) Then
-                    t.Text += dRow(i) & txtDelimiter.Text
+                    t.AppendText(dRow(i) & txtDelimiter.Text)
                 Else
-                    t.Text += """" & Replace(dRow(i) & "", """", """""") & """" & txtDelimiter.Text
+                    t.AppendText("""" & Replace(dRow(i) & "", """", """""") & """" & txtDelimiter.Text)
                 End If
             Next
-            t.Text &= AppExt.GetNewLines(1)
+            t.AppendText(AppExt.GetNewLines(1))
         Next
 
         t.Text &= AppExt.GetNewLines(3)

@@ -36,6 +36,14 @@ Public Class ExporterTests
             Assert.Contains("'----filename: /tmp/out\Customer Names.csv" & vbCrLf & """Ann"";" & vbCrLf, content)
             Assert.StartsWith("Error: Table=Missing;", Assert.Single(Items(f.lstErrors.Items)))
             Assert.Equal("Ann", DirectCast(f.dgMain.DataSource, DataSet).Tables("Customers").Rows(0)("Name"))
+
+            ' a second export holds each table once, and a result of thousands of rows comes in moments
+            f.lstDestinations.Items.Add("with recursive n(x) as (select 1 union all select x + 1 from n where x < 3000) select x, 'n' || x from n")
+            Dim clock = Diagnostics.Stopwatch.StartNew()
+            f.btnGenerate.PerformClick()
+            Assert.InRange(clock.ElapsedMilliseconds, 0, 10000)
+            Assert.Equal(2, f.txtContent.Text.Split({"\Missing.csv"}, StringSplitOptions.None).Length)
+            Assert.Contains(vbCrLf & "3000;""n3000"";" & vbCrLf, f.txtContent.Text)
         End Using
     End Sub
 
