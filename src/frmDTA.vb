@@ -15,11 +15,11 @@ Public Class frmDTA
 
     End Sub
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDTA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FormManagement.LoadFormSettings(Me)
     End Sub
 
-    Private Sub frmMain_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmDTA_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         FormManagement.SaveFormSettings(Me)
         ' Either connection may never have been created.
         If Not objSource Is Nothing Then

@@ -24,11 +24,11 @@ Public Class frmExporter
 
 #Region "Form Events"
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmExporter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FormManagement.LoadFormSettings(Me)
     End Sub
 
-    Private Sub frmMain_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmExporter_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         FormManagement.SaveFormSettings(Me)
         If objSource IsNot Nothing Then objSource.Close()
         If objDest IsNot Nothing Then objDest.Close()
@@ -128,7 +128,7 @@ Public Class frmExporter
         Next
     End Sub
 
-    Private Sub btnRails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerate.Click
+    Private Sub btnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerate.Click
         Dim ds As New DataSet
         Dim i As Integer = 0
         lstErrors.Items.Clear()
@@ -222,7 +222,7 @@ Public Class frmExporter
         Return (action.Text = "existing_project")
     End Function
 
-    Private Sub rubyDir_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles destDir.SelectedIndexChanged
+    Private Sub destDir_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles destDir.SelectedIndexChanged
 
     End Sub
 End Class

@@ -18,11 +18,11 @@ Public Class frmRails
 
 #End Region
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRails_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FormManagement.LoadFormSettings(Me)
     End Sub
 
-    Private Sub frmMain_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmRails_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         FormManagement.SaveFormSettings(Me)
 
         If objSource IsNot Nothing Then
