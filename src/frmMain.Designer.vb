@@ -19,12 +19,12 @@ Partial Class frmMain
         Me.mnuDatabase_Tools = New System.Windows.Forms.MenuItem
         Me.mnuDTA = New System.Windows.Forms.MenuItem
         Me.mnuDataExporter = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.mnuRails_Tools = New System.Windows.Forms.MenuItem
+        Me.mnuNewRailsProject = New System.Windows.Forms.MenuItem
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuDatabase_Tools, Me.MenuItem2})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuDatabase_Tools, Me.mnuRails_Tools})
         '
         'mnuDatabase_Tools
         '
@@ -42,16 +42,16 @@ Partial Class frmMain
         Me.mnuDataExporter.Index = 1
         Me.mnuDataExporter.Text = "Data Exporter"
         '
-        'MenuItem2
+        'mnuRails_Tools
         '
-        Me.MenuItem2.Index = 1
-        Me.MenuItem2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1})
-        Me.MenuItem2.Text = "Rails Tools"
+        Me.mnuRails_Tools.Index = 1
+        Me.mnuRails_Tools.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuNewRailsProject})
+        Me.mnuRails_Tools.Text = "Rails Tools"
         '
-        'MenuItem1
+        'mnuNewRailsProject
         '
-        Me.MenuItem1.Index = 0
-        Me.MenuItem1.Text = "Create New Project from Access"
+        Me.mnuNewRailsProject.Index = 0
+        Me.mnuNewRailsProject.Text = "Create New Project from Access"
         '
         'frmMain
         '
@@ -66,10 +66,10 @@ Partial Class frmMain
     End Sub
 #End Region
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
-    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuRails_Tools As System.Windows.Forms.MenuItem
     Friend WithEvents mnuDatabase_Tools As System.Windows.Forms.MenuItem
     Friend WithEvents mnuDTA As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuNewRailsProject As System.Windows.Forms.MenuItem
     Friend WithEvents mnuDataExporter As System.Windows.Forms.MenuItem
 
 End Class

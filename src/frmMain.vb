@@ -19,7 +19,7 @@ Public Class frmMain
         f.Show()
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub mnuNewRailsProject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNewRailsProject.Click
         Dim f As New frmRails
         f.MdiParent = Me
         f.Show()

@@ -8,7 +8,7 @@ Public Class MainConsoleTests
             main.Show()
             main.mnuDTA.PerformClick()
             main.mnuDataExporter.PerformClick()
-            main.MenuItem1.PerformClick()
+            main.mnuNewRailsProject.PerformClick()
             main.mnuDTA.PerformClick()
 
             Dim kinds = main.MdiChildren.Select(Function(f) f.GetType()).ToArray()

@@ -3,7 +3,7 @@ Public Class RailsTests
     <Fact>
     Public Sub LoadListsTheTablesAndTheButtonsMoveThem()
         Using main As New frmMain
-            Dim f = OpenTool(Of frmRails)(main, main.MenuItem1)
+            Dim f = OpenTool(Of frmRails)(main, main.mnuNewRailsProject)
             LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
             f.btnLoad.PerformClick()
             Assert.Equal({"Customers", "Orders"}, Items(f.lstTables.Items))
@@ -18,7 +18,7 @@ Public Class RailsTests
     <Fact>
     Public Sub BatchFileHasTheFolderLinesAndOneScaffoldPerTable()
         Using main As New frmMain
-            Dim f = OpenTool(Of frmRails)(main, main.MenuItem1)
+            Dim f = OpenTool(Of frmRails)(main, main.mnuNewRailsProject)
             LoadAndAddAll(f.SourceConnectionString, f.btnLoad, f.btnSelectAll, f.btnAddTable)
             f.lstDestinations.Items.Add("Missing")
             f.lstDestinations.Items.Add("select Name from Customers")
