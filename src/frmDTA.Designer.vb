@@ -45,7 +45,7 @@ Partial Class frmDTA
     Friend WithEvents btnRails As System.Windows.Forms.Button
     Friend WithEvents lstErrors As System.Windows.Forms.ListBox
     Friend WithEvents lblErrors As System.Windows.Forms.Label
-    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents tpDatagrid As System.Windows.Forms.TabPage
     Friend WithEvents dgMain As System.Windows.Forms.DataGrid
     Friend WithEvents lblOption1 As System.Windows.Forms.Label
 
@@ -80,7 +80,7 @@ Partial Class frmDTA
         Me.txtScript = New System.Windows.Forms.RichTextBox
         Me.tpRailsMigration = New System.Windows.Forms.TabPage
         Me.txtRails = New System.Windows.Forms.RichTextBox
-        Me.TabPage1 = New System.Windows.Forms.TabPage
+        Me.tpDatagrid = New System.Windows.Forms.TabPage
         Me.dgMain = New System.Windows.Forms.DataGrid
         Me.btnLoad = New System.Windows.Forms.Button
         Me.btnRegenXML = New System.Windows.Forms.Button
@@ -93,7 +93,7 @@ Partial Class frmDTA
         Me.GroupBox1.SuspendLayout()
         Me.tpScript.SuspendLayout()
         Me.tpRailsMigration.SuspendLayout()
-        Me.TabPage1.SuspendLayout()
+        Me.tpDatagrid.SuspendLayout()
         CType(Me.dgMain, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -137,7 +137,7 @@ Partial Class frmDTA
         Me.tcMain.Controls.Add(Me.tpOptions)
         Me.tcMain.Controls.Add(Me.tpScript)
         Me.tcMain.Controls.Add(Me.tpRailsMigration)
-        Me.tcMain.Controls.Add(Me.TabPage1)
+        Me.tcMain.Controls.Add(Me.tpDatagrid)
         Me.tcMain.Location = New System.Drawing.Point(8, 104)
         Me.tcMain.Name = "tcMain"
         Me.tcMain.SelectedIndex = 0
@@ -351,14 +351,14 @@ Partial Class frmDTA
         Me.txtRails.Tag = "off"
         Me.txtRails.Text = ""
         '
-        'TabPage1
+        'tpDatagrid
         '
-        Me.TabPage1.Controls.Add(Me.dgMain)
-        Me.TabPage1.Location = New System.Drawing.Point(4, 22)
-        Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.Size = New System.Drawing.Size(624, 262)
-        Me.TabPage1.TabIndex = 4
-        Me.TabPage1.Text = "Data Grid"
+        Me.tpDatagrid.Controls.Add(Me.dgMain)
+        Me.tpDatagrid.Location = New System.Drawing.Point(4, 22)
+        Me.tpDatagrid.Name = "tpDatagrid"
+        Me.tpDatagrid.Size = New System.Drawing.Size(624, 262)
+        Me.tpDatagrid.TabIndex = 4
+        Me.tpDatagrid.Text = "Data Grid"
         '
         'dgMain
         '
@@ -432,7 +432,7 @@ Partial Class frmDTA
         Me.GroupBox1.ResumeLayout(False)
         Me.tpScript.ResumeLayout(False)
         Me.tpRailsMigration.ResumeLayout(False)
-        Me.TabPage1.ResumeLayout(False)
+        Me.tpDatagrid.ResumeLayout(False)
         CType(Me.dgMain, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

@@ -30,7 +30,7 @@ Partial Class frmExporter
     Friend WithEvents lstErrors As System.Windows.Forms.ListBox
     Friend WithEvents lblErrors As System.Windows.Forms.Label
     Friend WithEvents dgMain As System.Windows.Forms.DataGrid
-    Friend WithEvents tpRails As System.Windows.Forms.TabPage
+    Friend WithEvents tpContent As System.Windows.Forms.TabPage
     Friend WithEvents tpDatagrid As System.Windows.Forms.TabPage
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents txtDelimiter As System.Windows.Forms.TextBox
@@ -64,7 +64,7 @@ Partial Class frmExporter
         Me.lblOption3 = New System.Windows.Forms.Label()
         Me.destDir = New System.Windows.Forms.ComboBox()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.tpRails = New System.Windows.Forms.TabPage()
+        Me.tpContent = New System.Windows.Forms.TabPage()
         Me.txtContent = New System.Windows.Forms.TextBox()
         Me.tpDatagrid = New System.Windows.Forms.TabPage()
         Me.dgMain = New System.Windows.Forms.DataGrid()
@@ -75,7 +75,7 @@ Partial Class frmExporter
         Me.tcMain.SuspendLayout()
         Me.tpSource.SuspendLayout()
         Me.tpOptions.SuspendLayout()
-        Me.tpRails.SuspendLayout()
+        Me.tpContent.SuspendLayout()
         Me.tpDatagrid.SuspendLayout()
         CType(Me.dgMain, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -101,7 +101,7 @@ Partial Class frmExporter
         '
         Me.tcMain.Controls.Add(Me.tpSource)
         Me.tcMain.Controls.Add(Me.tpOptions)
-        Me.tcMain.Controls.Add(Me.tpRails)
+        Me.tcMain.Controls.Add(Me.tpContent)
         Me.tcMain.Controls.Add(Me.tpDatagrid)
         Me.tcMain.Location = New System.Drawing.Point(8, 56)
         Me.tcMain.Name = "tcMain"
@@ -259,14 +259,14 @@ Partial Class frmExporter
         Me.Label2.TabIndex = 2
         Me.Label2.Text = "Export Folder"
         '
-        'tpRails
+        'tpContent
         '
-        Me.tpRails.Controls.Add(Me.txtContent)
-        Me.tpRails.Location = New System.Drawing.Point(4, 22)
-        Me.tpRails.Name = "tpRails"
-        Me.tpRails.Size = New System.Drawing.Size(624, 262)
-        Me.tpRails.TabIndex = 3
-        Me.tpRails.Text = "Content"
+        Me.tpContent.Controls.Add(Me.txtContent)
+        Me.tpContent.Location = New System.Drawing.Point(4, 22)
+        Me.tpContent.Name = "tpContent"
+        Me.tpContent.Size = New System.Drawing.Size(624, 262)
+        Me.tpContent.TabIndex = 3
+        Me.tpContent.Text = "Content"
         '
         'txtContent
         '
@@ -346,7 +346,7 @@ Partial Class frmExporter
         Me.tcMain.ResumeLayout(False)
         Me.tpSource.ResumeLayout(False)
         Me.tpOptions.ResumeLayout(False)
-        Me.tpRails.ResumeLayout(False)
+        Me.tpContent.ResumeLayout(False)
         Me.tpDatagrid.ResumeLayout(False)
         CType(Me.dgMain, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
