@@ -53,13 +53,13 @@ Public Class frmDTA
         End If
 
         ' The restriction order is catalog, schema, table name, table type; "TABLE" leaves out
-        ' views and system tables. Column 2 of the result is TABLE_NAME.
+        ' views and system tables.
         Dim tblUserTables As DataTable = objSource.GetOleDbSchemaTable _
             (OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
 
         lstTables.Items.Clear()
         For i = 0 To tblUserTables.Rows.Count - 1
-            lstTables.Items.Add(tblUserTables.Rows(i).Item(2))
+            lstTables.Items.Add(tblUserTables.Rows(i).Item(TABLE_NAME_COL))
         Next
 
         'DO NOT close the connection as data readers are still busy
