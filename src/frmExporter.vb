@@ -1,6 +1,4 @@
-Imports System.Drawing.Color
 Imports System.Data.OleDb
-Imports Microsoft.Win32
 
 Public Class frmExporter
     Inherits System.Windows.Forms.Form
@@ -130,7 +128,6 @@ Public Class frmExporter
 
     Private Sub btnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGenerate.Click
         Dim ds As New DataSet
-        Dim i As Integer = 0
         lstErrors.Items.Clear()
         txtContent.Text = ""
 
@@ -170,8 +167,6 @@ Public Class frmExporter
             ' A failed Fill is listed here, and the empty table is still written and returned.
             lstErrors.Items.Add("Error: Table=" & tblName & ";" & ex.Message)
         End Try
-
-        Dim bAddedTimeStamp As Boolean = False
 
 
         ' This edits the control's text, so the trailing backslash stays for later tables and
