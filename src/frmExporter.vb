@@ -99,27 +99,27 @@ Public Class frmExporter
     End Sub
 
     Public Sub ColorizeRichText(ByVal colorCodes As Array, ByVal rtf As RichTextBox)
-        Dim aNum As Integer
-        Dim b As Array
-        Dim i As Integer = 0
-        Dim x As Integer
+        Dim i As Integer
+        Dim colorCode As Array
+        Dim loopCounter As Integer = 0
+        Dim kwPos As Integer
 
-        For Each b In colorCodes
+        For Each colorCode In colorCodes
             ' Element 0 of each entry in colorCodes is an HTML color string; elements 1 onward are
             ' the terms painted in that color, matched case-insensitively.
-            For aNum = 1 To b.Length - 1 Step 1
-                x = InStr(rtf.Text, b(aNum), vbTextCompare)
+            For i = 1 To colorCode.Length - 1 Step 1
+                kwPos = InStr(rtf.Text, colorCode(i), vbTextCompare)
 
-                While x > 0
-                    rtf.Select(x - 1, Len(b(aNum)))
-                    rtf.SelectionColor = System.Drawing.ColorTranslator.FromHtml(b(0))
-                    ' InStr is 1-based and Select is 0-based, hence x - 1 above. A match at x = 5
-                    ' of length 3 selects from index 4, and the next search starts at 8.
-                    x = InStr(x + Len(b(aNum)), rtf.Text, b(aNum), vbTextCompare)
-                    ' i is never reset, so it counts matches across every term and color. Once it
-                    ' passes 10000, each later term gets at most one highlight.
-                    i = i + 1
-                    If i > 10000 Then Exit While ' If for some strange reason we get into an infinite loop.
+                While kwPos > 0
+                    rtf.Select(kwPos - 1, Len(colorCode(i)))
+                    rtf.SelectionColor = System.Drawing.ColorTranslator.FromHtml(colorCode(0))
+                    ' InStr is 1-based and Select is 0-based, hence kwPos - 1 above. A match at
+                    ' kwPos = 5 of length 3 selects from index 4, and the next search starts at 8.
+                    kwPos = InStr(kwPos + Len(colorCode(i)), rtf.Text, colorCode(i), vbTextCompare)
+                    ' loopCounter is never reset, so it counts matches across every term and color.
+                    ' Once it passes 10000, each later term gets at most one highlight.
+                    loopCounter = loopCounter + 1
+                    If loopCounter > 10000 Then Exit While ' If for some strange reason we get into an infinite loop.
                 End While
 
             Next
