@@ -11,7 +11,7 @@ Module DTAColors
         ''' </summary>
         Public Shared blueColor() As String = {ColorTranslator.ToHtml(Color.Navy), "datatransferscript", "action"}
 
-        Public Shared redcolor() As String = {ColorTranslator.ToHtml(Color.Red), "servermappath", "transfermode", "action=", "skipidentity", "tablename", "sourceconnectionstring", "destinationconnectionstring"}
+        Public Shared redColor() As String = {ColorTranslator.ToHtml(Color.Red), "servermappath", "transfermode", "action=", "skipidentity", "tablename", "sourceconnectionstring", "destinationconnectionstring"}
 
     End Class
 

@@ -145,7 +145,7 @@ Public Class frmDTA
 
     Private Sub ColorizeScript()
         'this function colorizes the script
-        Dim colorCodes() As Array = New Array(1) {DTAColors.DTAScript.blueColor, DTAColors.DTAScript.redcolor}
+        Dim colorCodes() As Array = New Array(1) {DTAColors.DTAScript.blueColor, DTAColors.DTAScript.redColor}
 
         ColorizeRichText(colorCodes, txtScript)
 
@@ -281,10 +281,10 @@ Public Class frmDTA
                 railsDataType = dr("dataType")
                 ' dataType holds a .NET type, so the mapper receives its full name, such as
                 ' "System.Int32".
-                t.Text += AppExt.GetTabs(3) & "t." + RailsLib.MapRailsType(railsDataType.ToString() & "", lstErrors) + AppExt.GetTabs(1) + ":" + (columnName.Substring(0, columnName.Length - 2)) & "_id"
+                t.Text += AppExt.GetTabs(3) & "t." + RailsLib.MapRailsType(railsDataType.ToString(), lstErrors) + AppExt.GetTabs(1) + ":" + (columnName.Substring(0, columnName.Length - 2)) & "_id"
             Else
                 railsDataType = dr("dataType")
-                t.Text += AppExt.GetTabs(3) & "t." + RailsLib.MapRailsType(railsDataType.ToString() & "", lstErrors) + AppExt.GetTabs(1) + ":" + columnName
+                t.Text += AppExt.GetTabs(3) & "t." + RailsLib.MapRailsType(railsDataType.ToString(), lstErrors) + AppExt.GetTabs(1) + ":" + columnName
             End If
             t.Text += vbCrLf
         Next

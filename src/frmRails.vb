@@ -258,10 +258,10 @@ Public Class frmRails
                 Dim n As Object = dr("dataType")
                 ' For example, "CustomerID" at ordinal 3 becomes "customer_id:" followed by the
                 ' mapped type.
-                t.Text += " " + s.Substring(0, s.Length - 2) + "_id" & ":" + RailsLib.MapRailsType(n.ToString() + "", lstErrors) & " "
+                t.Text += " " + s.Substring(0, s.Length - 2) + "_id" & ":" + RailsLib.MapRailsType(n.ToString(), lstErrors) & " "
             Else
                 Dim n As Object = dr("dataType")
-                t.Text += " " + s & ":" + RailsLib.MapRailsType(n.ToString() + "", lstErrors) & " "
+                t.Text += " " + s & ":" + RailsLib.MapRailsType(n.ToString(), lstErrors) & " "
             End If
 
         Next
